@@ -107,4 +107,18 @@ Partial Public Class AboutBox
 		End Get
 	End Property
 
+	''' <summary>
+	''' The text at that path in the application-info document, ApplicationInfo.xml beside the
+	''' program, or the default where the document or the node is missing.
+	''' </summary>
+	Private Function GetElementText(path As String, defaultValue As String) As String
+		Dim infoFile As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ApplicationInfo.xml")
+		If _xmlDocument Is Nothing AndAlso File.Exists(infoFile) Then
+			_xmlDocument = New XmlDocument()
+			_xmlDocument.Load(infoFile)
+		End If
+		Dim node As XmlNode = If(_xmlDocument Is Nothing, Nothing, _xmlDocument.SelectSingleNode(path))
+		Return If(node Is Nothing, defaultValue, node.InnerText)
+	End Function
+
 End Class

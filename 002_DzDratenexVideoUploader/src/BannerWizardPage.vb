@@ -16,4 +16,12 @@ Public Class BannerWizardPage
 			SetValue(BannerImageProperty, value)
 		End Set
 	End Property
+	''' <summary>
+	''' The text that follows the program's name in the host window's title while the page shows.
+	''' </summary>
+	Public Property WindowTitle As String
+	''' <summary>
+	''' The page's height; the host window is this plus its 31-pixel frame.
+	''' </summary>
+	Public Property PageHeight As Double
 End Class

@@ -50,6 +50,15 @@ Public Class HttpUploadStartedEventArgs
 			Return _serverFileName
 		End Get
 	End Property
+
+	''' <summary>
+	''' The length of the source file in bytes.
+	''' </summary>
+	Public ReadOnly Property UploadSize() As Long
+		Get
+			Return New IO.FileInfo(_sourceFile).Length
+		End Get
+	End Property
 	''' <summary>
 	''' Friend constructors mean only this assembly can raise these events. Handlers can only read
 	''' them.
@@ -82,14 +91,29 @@ End Class
 Public Class HttpUploadFailedEventArgs
 	Inherits HttpUploadStartedEventArgs
 	Private _errorObject As Exception
+	Private _videoInfoJSON As String
 	Public ReadOnly Property ErrorObject() As Exception
 		Get
 			Return _errorObject
 		End Get
 	End Property
-	Friend Sub New(sourceFile As String, serverFolder As String, serverFileName As String, errorObject As Exception)
+	Public ReadOnly Property ErrorMessage() As String
+		Get
+			Return _errorObject.Message
+		End Get
+	End Property
+	''' <summary>
+	''' The properties of the video that failed to upload, as JSON.
+	''' </summary>
+	Public ReadOnly Property VideoInfoJSON() As String
+		Get
+			Return _videoInfoJSON
+		End Get
+	End Property
+	Friend Sub New(sourceFile As String, serverFolder As String, serverFileName As String, errorObject As Exception, videoInfoJSON As String)
 		MyBase.New(sourceFile, serverFolder, serverFileName)
 		_errorObject = errorObject
+		_videoInfoJSON = videoInfoJSON
 	End Sub
 End Class
 

@@ -1,19 +1,58 @@
 Imports System.IO
 Imports System.Net
 Imports System.Web
+Imports Newtonsoft.Json
 Friend Class DratenexVideoUploader
 
     Private _userid As String
     Private WithEvents _uploader As New WebClient
-    Friend Event UploadFileStarted(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
-    Friend Event UploadFileCompleted(sender As Object, e As System.Net.UploadFileCompletedEventArgs)
-    Friend Event UploadFileFailed(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Friend Event HttpUploadStarted(sender As Object, e As HttpUploadStartedEventArgs)
+    Friend Event HttpUploadCompleted(sender As Object, e As HttpUploadCompletedEventArgs)
+    Friend Event HttpUploadFailed(sender As Object, e As HttpUploadFailedEventArgs)
     Friend Event UploadFileCanceled(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
-    Friend Event UploadProgressChanged(sender As Object, e As UploadProgressChangedEventArgs)
+    Friend Event HttpUploadProgressChanged(sender As Object, e As HttpUploadProgressChangedEventArgs)
 
     Private _appData As CustomerContracts.AppData
     Private _startTime As System.DateTime
     Private _previousBytes As Long
+    Private ReadOnly _logonUserID As String
+    Private ReadOnly _logonPassword As String
+    Private _userDisplayName As String
+    Private _courseId As String
+    Private _started As HttpUploadStartedEventArgs
+
+    Friend Sub New(logonUserID As String, logonPassword As String, mainSiteNode As String)
+        _logonUserID = logonUserID
+        _logonPassword = logonPassword
+        Me.UserAccountCode = mainSiteNode
+    End Sub
+
+    Friend ReadOnly Property UserID As String
+        Get
+            Return _logonUserID
+        End Get
+    End Property
+
+    ''' <summary>The server node's API address chosen at login.</summary>
+    Friend ReadOnly Property UserAccountCode As String
+
+    ''' <summary>The account's name, as requestToken answers it.</summary>
+    Friend ReadOnly Property UserDisplayName As String
+        Get
+            Return _userDisplayName
+        End Get
+    End Property
+
+    Friend Property Simulate As Boolean
+
+    Friend Property VideoFileToUpload As String
+    Friend Property VideoName As String
+    Friend Property VideoDescription As String
+    Friend Property VideoTags As String
+    Friend Property VideoLessonTitle As String
+    Friend Property VideoLessonContentElement As String
+    Friend Property VideoCategory As String
+    Friend Property VideoType As VideoType
 
     Friend Property CurrentAppData As CustomerContracts.AppData
         Get
@@ -81,7 +120,12 @@ Friend Class DratenexVideoUploader
 
         res.Result = True
         _userid = userID
+        _userDisplayName = loginResult.name
         Return res
+    End Function
+
+    Friend Function Logon() As CustomerContracts.BooleanResult
+        Return Login(UserID, _logonPassword)
     End Function
 
     Friend Sub LoginAsync(userID As String, password As String, callback As System.ComponentModel.RunWorkerCompletedEventHandler)
@@ -113,6 +157,7 @@ Friend Class DratenexVideoUploader
     End Sub
 
     Friend Function GetWeekList(courseID As String) As WeekListAPIResult
+        _courseId = courseID
         Dim result = ExecuteApi(Of WeekListAPIResult)(_userid, courseID, "certification.api&mode=getWeekList")
 
         If (result.Succeed) Then
@@ -131,6 +176,11 @@ Friend Class DratenexVideoUploader
         uploadWorker.RunWorkerAsync()
     End Sub
 
+    ''' <summary>Uploads VideoFileToUpload to the week picked in the course whose weeks were listed last.</summary>
+    Friend Sub BeginUploadVideoFile()
+        UploadVideo(VideoFileToUpload, VideoName, _courseId, VideoLessonContentElement)
+    End Sub
+
     Friend Sub UploadVideo(filePath As String, title As String, courseId As String, weekId As String)
         '2) Post the file
         Dim fullname As String
@@ -145,7 +195,7 @@ Friend Class DratenexVideoUploader
         nonse = GetRandomString(5)
         signature = getSignature(SessionToken, "APP_SECRET_PLACEHOLDER", nonse)
 
-        uploadUrl = "http://upload.example/api.php?"
+        uploadUrl = My.Settings.UploadUrl
 
         body = String.Format("key={0}&signaturemethod=MD5&signature={1}&noncemethod=MD5&nonce={2}&title={3}" _
                              & "&section_id={4}&section_seq={5}",
@@ -155,7 +205,8 @@ Friend Class DratenexVideoUploader
         Debug.Print(uploadUrl)
 
         ' Send the file
-        RaiseEvent UploadFileStarted(Me, Nothing)
+        _started = New HttpUploadStartedEventArgs(filePath, My.Settings.UploadUrl, title)
+        RaiseEvent HttpUploadStarted(Me, _started)
         ' Upload the file using managed code
         Try
             _uploader.UploadFileAsync(New Uri(uploadUrl), "POST", fullname)
@@ -177,15 +228,19 @@ Friend Class DratenexVideoUploader
         If e.Cancelled Then
             RaiseEvent UploadFileCanceled(Me, Nothing)
         ElseIf e.Error IsNot Nothing Then
-            RaiseEvent UploadFileFailed(Me, Nothing)
+            Dim videoInfo = New With {VideoFileToUpload, VideoName, VideoDescription, VideoTags, VideoLessonTitle,
+                                      VideoLessonContentElement, VideoCategory, .VideoType = VideoType.ToString()}
+            RaiseEvent HttpUploadFailed(Me, New HttpUploadFailedEventArgs(_started.SourceFile, _started.ServerFolder, _started.ServerFileName,
+                                                                          e.Error, JsonConvert.SerializeObject(videoInfo)))
         Else
-            RaiseEvent UploadFileCompleted(Me, e)
+            RaiseEvent HttpUploadCompleted(Me, New HttpUploadCompletedEventArgs(_started.SourceFile, _started.ServerFolder, _started.ServerFileName,
+                                                                                Date.Now - _startTime))
         End If
     End Sub
 
     Private Sub _uploader_UploadProgressChanged(sender As Object, e As System.Net.UploadProgressChangedEventArgs) Handles _uploader.UploadProgressChanged
         ' This is the primary method to monitor upload status.
-        RaiseEvent UploadProgressChanged(Me, e)
+        RaiseEvent HttpUploadProgressChanged(Me, New HttpUploadProgressChangedEventArgs(e.BytesSent, e.TotalBytesToSend))
     End Sub
 
     Private Function getSignature(apiKey As String, secretKey As String, content As String) As String
@@ -193,6 +248,69 @@ Friend Class DratenexVideoUploader
         Return GetMD5Hash(pattern)
     End Function
 
+    ''' <summary>
+    ''' Posts the user id and value (the password for requestToken, the course id for getWeekList) to
+    ''' the chosen node with the api string; Succeed when the answer's code is 0, else Errmsg tells why.
+    ''' </summary>
+    Private Function ExecuteApi(Of T As APIResult)(userID As String, api As String) As ApiCallResult(Of T)
+        Return ExecuteApi(Of T)(userID, Nothing, api)
+    End Function
+
+    Private Function ExecuteApi(Of T As APIResult)(userID As String, value As String, api As String) As ApiCallResult(Of T)
+        Dim res As New ApiCallResult(Of T)
+        Try
+            Using client As New WebClient
+                Dim form As New Specialized.NameValueCollection From {{"userid", If(userID, "")}, {"value", If(value, "")}}
+                Dim answer As String = System.Text.Encoding.UTF8.GetString(client.UploadValues(UserAccountCode & api, form))
+                res.Result = JsonConvert.DeserializeObject(Of T)(answer)
+            End Using
+            res.Succeed = (res.Result.code = 0)
+            res.Errmsg = res.Result.msg
+        Catch ex As Exception
+            res.Errmsg = ex.Message
+        End Try
+        Return res
+    End Function
+
+    Private Shared Function GetRandomString(length As Integer) As String
+        Const Chars As String = "abcdefghijklmnopqrstuvwxyz0123456789"
+        Dim random As New Random()
+        Return New String(Enumerable.Range(0, length).Select(Function(i) Chars(random.Next(Chars.Length))).ToArray())
+    End Function
+
+    ''' <summary>Lowercase hex of the MD5 of the UTF-8 text.</summary>
+    Private Shared Function GetMD5Hash(text As String) As String
+        Using md5 = System.Security.Cryptography.MD5.Create()
+            Return String.Concat(md5.ComputeHash(System.Text.Encoding.UTF8.GetBytes(text)).Select(Function(b) b.ToString("x2")))
+        End Using
+    End Function
+
+    ''' <summary>The server nodes of the login page, from the program's settings.</summary>
+    Friend Shared Function GetMainNodes() As List(Of Dratenex)
+        Return My.Settings.MainNodes.Cast(Of String)().Select(Function(node) New Dratenex With {.Node = node}).ToList()
+    End Function
+
+    ''' <summary>The categories used before, which SavePreferences keeps.</summary>
+    Friend Shared Function GetVideoCategories() As String()
+        Return My.Settings.VideoCategories.Cast(Of String)().ToArray()
+    End Function
+
+End Class
+
+Friend Enum VideoType
+    [Public]
+    [Private]
+End Enum
+
+''' <summary>A server node of the login page; Node is its API address.</summary>
+Public Class Dratenex
+    Public Property Node As String
+End Class
+
+Friend Class ApiCallResult(Of T)
+    Friend Property Succeed As Boolean
+    Friend Property Result As T
+    Friend Property Errmsg As String
 End Class
 
 Public Class APIResult

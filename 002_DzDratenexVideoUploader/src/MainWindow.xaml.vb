@@ -24,6 +24,12 @@ Partial Public Class MainWindow
     Private WithEvents _uploadTimer As simpleTimer
     Private WithEvents _appUpdater As wizAppUpdateClientUI.AppUpdater
 
+    ''' <summary>
+    ''' The window that hosts the uploader: its IPC properties carry the start's values, and its
+    ''' title and height follow the current page.
+    ''' </summary>
+    Friend Property ParentWindow As HostWindow
+
     Public Sub New()
 
         InitializeComponent()
@@ -62,7 +68,7 @@ Partial Public Class MainWindow
                 '-- get any source video file parameter
                 mainSourceVideoFilepath = Me.ParentWindow.GetIpcPropertyValue("f")
                 ' Auto-browse mode is on only when the "f" property holds a non-empty path.
-                ' Otherwise the normal interactive start below is used.
+                ' The set-up below runs either way; auto-browse adds the file's info to it.
                 shouldAutoBrowseMode = Not (mainSourceVideoFilepath.IsNullOrEmpty())
 
 
@@ -74,8 +80,7 @@ Partial Public Class MainWindow
         End Try
 
 
-        If shouldAutoBrowseMode = False Then
-            '-- no Auto open file
+        '-- set-up for every start; with a source file, its info is added below
 
             '-- init main page
             Me.WizardPage_Intro.Title = TITLE
@@ -165,6 +170,8 @@ Partial Public Class MainWindow
                                                Return d.ToString("dd" & " \d\a\y\s " & _
                                                      "hh\:mm\:ss")
                                            End Function)
+            '-- the upload page shows the timer's values
+            Me.WizardPage_Upload.DataContext = _uploadTimer
 
 
             '-- begin with first page
@@ -174,9 +181,9 @@ Partial Public Class MainWindow
             Me.UploadWizard.ShowAboutPage = True
             Me.UploadWizard.AboutPageTitle = "Dratenex Video Uploader"
             Me.UploadWizard.AboutPageDescription = " "
-            Me.UploadWizard.AboutPageContent = CreateWizardPageContent(New AboutWizardPage())
+            Me.UploadWizard.AboutPageContent = CreateWizardPageContent(New AboutBox())
 
-        Else
+        If shouldAutoBrowseMode Then
 
             '-- show file info box
             Me.groupVideoFileInfo.Visibility = Windows.Visibility.Visible
@@ -584,7 +591,7 @@ Partial Public Class MainWindow
 
 
     '-- Waiting for wizard page to finish initializing
-    Private Sub WizardPage_VideoSettings_Course_Initializing()
+    Private Sub WizardPage_VideoSettings_Course_Initializing() Handles WizardPage_VideoSettings_Course.Initializing
 
         '-- load course list
         RefreshCourseList()
@@ -609,7 +616,7 @@ Partial Public Class MainWindow
             Sub(sender As Object, e As RunWorkerCompletedEventArgs)
 
                 '-- get the course list
-                Dim _resCourseList As CourseListAPIResult = _uploader.GetCourseListByAPI()
+                Dim _resCourseList As CourseListAPIResult = _uploader.GetCourseList()
 
                 '-- update UI (post on UI thread at this point)
                 Me.Dispatcher.Invoke( _
@@ -691,7 +698,7 @@ Partial Public Class MainWindow
 
 
     '-- Waiting for wizard page to finish initializing
-    Private Sub WizardPage_VideoSettings_Week_Initializing()
+    Private Sub WizardPage_VideoSettings_Week_Initializing() Handles WizardPage_VideoSettings_Week.Initializing
 
         '-- load week list
         RefreshWeekList()
@@ -700,6 +707,9 @@ Partial Public Class MainWindow
 
     '-- Refresh week list
     Private Sub RefreshWeekList()
+
+        '-- the course picked on the course page
+        Dim courseID As String = DirectCast(Me.lstCourses.SelectedItem, Course).id
 
         '-- show loading state
         VisualStateManager.GoToElementState( _
@@ -716,7 +726,7 @@ Partial Public Class MainWindow
             Sub(sender As Object, e As RunWorkerCompletedEventArgs)
 
                 '-- get the week list
-                Dim _resWeekList As WeekListAPIResult = _uploader.GetWeekListByAPI()
+                Dim _resWeekList As WeekListAPIResult = _uploader.GetWeekList(courseID)
 
                 '-- push weeks onto listbox
                 Me.Dispatcher.Invoke( _
@@ -790,7 +800,7 @@ Partial Public Class MainWindow
 
 
     '-- Launching wizard page
-    Private Sub WizardPage_VideoSettings_Launching()
+    Private Sub WizardPage_VideoSettings_Launching() Handles WizardPage_VideoSettings.Launching
 
         '-- show current account info
         Me.txtCurrentAccount.Text = _uploader.UserDisplayName
@@ -827,7 +837,7 @@ Partial Public Class MainWindow
 
 
     '-- Launching wizard page
-    Private Sub WizardPage_Upload_Launching()
+    Private Sub WizardPage_Upload_Launching() Handles WizardPage_Upload.Launching
 
         '-- show approriate desc text
         Me.txtUploadPageDesc01.Text = _
@@ -842,7 +852,7 @@ Partial Public Class MainWindow
 
 
     '-- Exiting wizard page
-    Private Sub WizardPage_Upload_Exiting()
+    Private Sub WizardPage_Upload_Exiting() Handles WizardPage_Upload.Exiting
 
 
         '-- Save preferences
@@ -861,6 +871,18 @@ Partial Public Class MainWindow
     End Sub
 
 
+    '-- save the auto-close choice and the category used, which the category box offers next time
+    Private Sub SavePreferences()
+
+        My.Settings.AutoCloseForm = CBool(Me.chkCloseWindowAutomatically.IsChecked)
+        If Not Me.txtVideoCategory.Text.IsNullOrEmpty AndAlso Not My.Settings.VideoCategories.Contains(Me.txtVideoCategory.Text) Then
+            My.Settings.VideoCategories.Add(Me.txtVideoCategory.Text)
+        End If
+        My.Settings.Save()
+
+    End Sub
+
+
     '__________________________________________________________________________
     ' PAGE: UPLOAD :: LOAD UPLOAD FORM
 
@@ -868,7 +890,7 @@ Partial Public Class MainWindow
     Private Sub BeginUpload()
 
         '-- get selected week
-        Dim selectedWeek As Week = DirectCast(Me.lstWeeks.SelectedItem, Week)
+        Dim selectedWeek As CourseWeek = DirectCast(Me.lstWeeks.SelectedItem, CourseWeek)
 
         '-- reset progress
         Me.txtUploadLog.Clear()
@@ -876,7 +898,7 @@ Partial Public Class MainWindow
         Me.progressUpload.Value = 0
 
         '-- configure uploader
-        _uploader.VideoFileToUpload = Me.txtSourceFile.Tag
+        _uploader.VideoFileToUpload = Me.btnPlayVideo.Tag
         ' Every uploader property must be assigned before BeginUploadVideoFile is called, since
         ' that call starts the upload with whatever values are set at that moment.
         _uploader.VideoName = Me.txtTitle.Text
@@ -884,8 +906,8 @@ Partial Public Class MainWindow
         _uploader.VideoTags = Me.txtTag.Text
         ' selectedWeek is dereferenced here, so a week must be selected before the upload page
         ' initializes.
-        _uploader.VideoLessonTitle = selectedWeek.Title
-        _uploader.VideoLessonContentElement = selectedWeek.ContentElement
+        _uploader.VideoLessonTitle = selectedWeek.name
+        _uploader.VideoLessonContentElement = selectedWeek.id
         _uploader.VideoCategory = Me.txtVideoCategory.Text
         ' Every upload is sent as a public video.
         _uploader.VideoType = VideoType.Public
@@ -913,7 +935,7 @@ Partial Public Class MainWindow
 
 
     '-- Waiting for wizard page to finish initializing
-    Private Sub WizardPage_Upload_Initializing()
+    Private Sub WizardPage_Upload_Initializing() Handles WizardPage_Upload.Initializing
 
         ' Queued at Loaded priority so BeginUpload runs after the upload page has been laid out
         ' and rendered, rather than inside page initialization.
