@@ -36,7 +36,7 @@ End Sub
 #Region "Methods"
 
 Protected Overridable Sub OnSelectedColorChanged(ByVal e As DependencyPropertyChangedEventArgs)
-    Me.SelectedColor = CType(e.NewValue, Color)
+    Me.SetCurrentValue(SelectedColorProperty, CType(e.NewValue, Color))
     ' Only this direction is wired: picker edits and palette clicks raise events but do not
     ' write back to SelectedColor.
     ColorPickerControl.SelectedColor = CType(e.NewValue, Color)
