@@ -167,7 +167,7 @@ Partial Public Class MainWindow
                                           End Function)
             '-- Progress text
             _uploadTimer.SetValueConverter(Function(d As TimeSpan) As String
-                                               Return d.ToString("dd" & " \d\a\y\s " & _
+                                               Return d.ToString("dd" & "\ \d\a\y\s\ " & _
                                                      "hh\:mm\:ss")
                                            End Function)
             '-- the upload page shows the timer's values
@@ -421,8 +421,8 @@ Partial Public Class MainWindow
         bw.WorkerReportsProgress = False
         bw.WorkerSupportsCancellation = False
 
-        AddHandler bw.RunWorkerCompleted, _
-            Sub(sender As Object, e As RunWorkerCompletedEventArgs)
+        AddHandler bw.DoWork, _
+            Sub(sender As Object, e As DoWorkEventArgs)
 
                 '-- perform logon
                 Dim logonResult As BooleanResult = _uploader.Logon()
@@ -612,8 +612,8 @@ Partial Public Class MainWindow
         bw.WorkerReportsProgress = False
         bw.WorkerSupportsCancellation = False
 
-        AddHandler bw.RunWorkerCompleted, _
-            Sub(sender As Object, e As RunWorkerCompletedEventArgs)
+        AddHandler bw.DoWork, _
+            Sub(sender As Object, e As DoWorkEventArgs)
 
                 '-- get the course list
                 Dim _resCourseList As CourseListAPIResult = _uploader.GetCourseList()
@@ -722,8 +722,8 @@ Partial Public Class MainWindow
         bw.WorkerReportsProgress = False
         bw.WorkerSupportsCancellation = False
 
-        AddHandler bw.RunWorkerCompleted, _
-            Sub(sender As Object, e As RunWorkerCompletedEventArgs)
+        AddHandler bw.DoWork, _
+            Sub(sender As Object, e As DoWorkEventArgs)
 
                 '-- get the week list
                 Dim _resWeekList As WeekListAPIResult = _uploader.GetWeekList(courseID)

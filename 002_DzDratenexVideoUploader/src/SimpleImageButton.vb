@@ -15,17 +15,16 @@ Public Class SimpleImageButton
 	''' <summary>
 	''' Dependency properties
 	''' </summary>
-	Public Shared ReadOnly NormalImageProperty As DependencyProperty = DependencyProperty.Register("DzNormalImage", GetType(ImageSource), GetType(SimpleImageButton), New FrameworkPropertyMetadata(Nothing))
+	Public Shared ReadOnly NormalImageProperty As DependencyProperty = DependencyProperty.Register("NormalImage", GetType(ImageSource), GetType(SimpleImageButton), New FrameworkPropertyMetadata(Nothing))
 	''' <summary>
-	''' The registered names differ from the wrapper names, so anything that finds these properties
-	''' by name, such as a style Setter, must use DzNormalImage, DzDisabledImage and
-	''' WizImageStretch.
+	''' The registered names are the wrapper names, so anything that finds these properties by
+	''' name, such as a style Setter, uses NormalImage, DisabledImage and Stretch.
 	''' </summary>
-	Public Shared ReadOnly DisabledImageProperty As DependencyProperty = DependencyProperty.Register("DzDisabledImage", GetType(ImageSource), GetType(SimpleImageButton), New FrameworkPropertyMetadata(Nothing))
+	Public Shared ReadOnly DisabledImageProperty As DependencyProperty = DependencyProperty.Register("DisabledImage", GetType(ImageSource), GetType(SimpleImageButton), New FrameworkPropertyMetadata(Nothing))
 	''' <summary>
 	''' Defaults to Uniform, which keeps the image's aspect ratio unless another Stretch is set.
 	''' </summary>
-	Public Shared ReadOnly StretchProperty As DependencyProperty = DependencyProperty.Register("WizImageStretch", GetType(Stretch), GetType(SimpleImageButton), New FrameworkPropertyMetadata(Stretch.Uniform))
+	Public Shared ReadOnly StretchProperty As DependencyProperty = DependencyProperty.Register("Stretch", GetType(Stretch), GetType(SimpleImageButton), New FrameworkPropertyMetadata(Stretch.Uniform))
 	''' <summary>
 	''' NormalImage dependency property as a .NET property
 	''' </summary>    
