@@ -168,12 +168,12 @@ Friend Class DratenexVideoUploader
     End Function
 
     Friend Sub GetWeekListAsync(course_id As String, callback As System.ComponentModel.RunWorkerCompletedEventHandler)
-        Dim uploadWorker = New System.ComponentModel.BackgroundWorker()
-        AddHandler uploadWorker.RunWorkerCompleted, callback
-        AddHandler uploadWorker.DoWork, Sub(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
-                                            e.Result = GetWeekList(course_id)
-                                        End Sub
-        uploadWorker.RunWorkerAsync()
+        Dim worker = New System.ComponentModel.BackgroundWorker()
+        AddHandler worker.RunWorkerCompleted, callback
+        AddHandler worker.DoWork, Sub(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+                                      e.Result = GetWeekList(course_id)
+                                  End Sub
+        worker.RunWorkerAsync()
     End Sub
 
     ''' <summary>Uploads VideoFileToUpload to the week picked in the course whose weeks were listed last.</summary>
@@ -182,24 +182,22 @@ Friend Class DratenexVideoUploader
     End Sub
 
     Friend Sub UploadVideo(filePath As String, title As String, courseId As String, weekId As String)
-        '2) Post the file
-        Dim fullname As String
-        Dim nonse As String
+        ' Post the file
+        Dim nonce As String
         Dim signature As String
         Dim uploadUrl As String
         Dim body As String
 
-        fullname = filePath
         _startTime = Date.Now
 
-        nonse = GetRandomString(5)
-        signature = getSignature(SessionToken, "APP_SECRET_PLACEHOLDER", nonse)
+        nonce = GetRandomString(5)
+        signature = getSignature(SessionToken, "APP_SECRET_PLACEHOLDER", nonce)
 
         uploadUrl = My.Settings.UploadUrl
 
         body = String.Format("key={0}&signaturemethod=MD5&signature={1}&noncemethod=MD5&nonce={2}&title={3}" _
                              & "&section_id={4}&section_seq={5}",
-                             SessionToken, signature, nonse, HttpUtility.UrlEncode(title), HttpUtility.UrlEncode(courseId), HttpUtility.UrlEncode(weekId))
+                             SessionToken, signature, nonce, HttpUtility.UrlEncode(title), HttpUtility.UrlEncode(courseId), HttpUtility.UrlEncode(weekId))
 
         uploadUrl += body
         Debug.Print(uploadUrl)
@@ -209,7 +207,7 @@ Friend Class DratenexVideoUploader
         RaiseEvent HttpUploadStarted(Me, _started)
         ' Upload the file using managed code
         Try
-            _uploader.UploadFileAsync(New Uri(uploadUrl), "POST", fullname)
+            _uploader.UploadFileAsync(New Uri(uploadUrl), "POST", filePath)
         Catch ex As WebException When ex.Status = WebExceptionStatus.ProtocolError
             Dim r As Stream = ex.Response.GetResponseStream
             Dim sr As New StreamReader(r)
