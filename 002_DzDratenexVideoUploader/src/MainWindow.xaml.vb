@@ -48,11 +48,11 @@ Partial Public Class MainWindow
         AppVersion = Assembly.GetEntryAssembly.GetName.Version.ToString()
 
         '-- initialize window title
-        Me.Title = TITLE
+        Me.Title = Title
         Me.Width = 960
 
         '-- init main page
-        Me.WizardPage_Intro.Title = TITLE
+        Me.WizardPage_Intro.Title = Title
 
 
         '-- check for autobrowse
@@ -83,7 +83,7 @@ Partial Public Class MainWindow
         '-- set-up for every start; with a source file, its info is added below
 
             '-- init main page
-            Me.WizardPage_Intro.Title = TITLE
+            Me.WizardPage_Intro.Title = Title
 
             '-- hide file info box
             Me.groupVideoFileInfo.Visibility = Windows.Visibility.Collapsed
@@ -304,7 +304,7 @@ Partial Public Class MainWindow
             ' The cast requires every wizard page to be a BannerWizardPage, as all pages declared
             ' for this window are. A negative index is skipped, and ParentWindow must be set
             ' whenever a page becomes current.
-            Me.ParentWindow.Title = String.Concat(Me.TITLE, " - ", CType(Me.UploadWizard.SelectedPage, BannerWizardPage).WindowTitle)
+            Me.ParentWindow.Title = String.Concat(Me.Title, " - ", CType(Me.UploadWizard.SelectedPage, BannerWizardPage).WindowTitle)
             ' The parent window height follows the page. For example, a PageHeight of 420 gives a
             ' parent height of 451.
             Me.ParentWindow.Height = CType(Me.UploadWizard.SelectedPage, BannerWizardPage).PageHeight + 31
@@ -341,9 +341,7 @@ Partial Public Class MainWindow
                     "All Files (*.*)|*.*"
 
         '-- show open file dialog
-        Dim bResult As Boolean = od.ShowDialog(Me)
-
-        If bResult Then
+        If od.ShowDialog(Me) Then
 
             '-- image selected
             Dim fi As New IO.FileInfo(od.FileName)
@@ -401,12 +399,11 @@ Partial Public Class MainWindow
         If Me.txtUserID.Text.IsNullOrEmpty Then
             ' Focus is queued at Input priority so it runs after the page is shown. The Else
             ' branch focuses the password box immediately.
-            Dim op As System.Windows.Threading.DispatcherOperation = _
-                Me.txtUserID.Dispatcher.BeginInvoke(System.Windows.Threading.DispatcherPriority.Input, _
-                                                    New Action(Sub()
-                                                                   Me.txtUserID.Focus()
-                                                                   Me.txtUserID.SelectAll()
-                                                               End Sub))
+            Me.txtUserID.Dispatcher.BeginInvoke(System.Windows.Threading.DispatcherPriority.Input, _
+                                                New Action(Sub()
+                                                               Me.txtUserID.Focus()
+                                                               Me.txtUserID.SelectAll()
+                                                           End Sub))
         Else
             Me.txtPassword.Focus()
         End If
@@ -616,7 +613,7 @@ Partial Public Class MainWindow
             Sub(sender As Object, e As DoWorkEventArgs)
 
                 '-- get the course list
-                Dim _resCourseList As CourseListAPIResult = _uploader.GetCourseList()
+                Dim courseListResult As CourseListAPIResult = _uploader.GetCourseList()
 
                 '-- update UI (post on UI thread at this point)
                 Me.Dispatcher.Invoke( _
@@ -624,7 +621,7 @@ Partial Public Class MainWindow
                 New System.Threading.ThreadStart(Sub()
 
                                                      '-- show output
-                                                     Me.lstCourses.ItemsSource = _resCourseList.Courses
+                                                     Me.lstCourses.ItemsSource = courseListResult.Courses
 
                                                      '-- scroll log to most recent entry
                                                      Me.Dispatcher.BeginInvoke( _
@@ -726,7 +723,7 @@ Partial Public Class MainWindow
             Sub(sender As Object, e As DoWorkEventArgs)
 
                 '-- get the week list
-                Dim _resWeekList As WeekListAPIResult = _uploader.GetWeekList(courseID)
+                Dim weekListResult As WeekListAPIResult = _uploader.GetWeekList(courseID)
 
                 '-- push weeks onto listbox
                 Me.Dispatcher.Invoke( _
@@ -734,7 +731,7 @@ Partial Public Class MainWindow
                     New System.Threading.ThreadStart(Sub()
 
                                                          '-- populate week list
-                                                         Me.lstWeeks.ItemsSource = _resWeekList.Weeks
+                                                         Me.lstWeeks.ItemsSource = weekListResult.Weeks
                                                          ' Preselects the first week so BeginUpload has a
                                                          ' Week to read when the user does not pick one.
                                                          Me.lstWeeks.SelectedIndex = 0
@@ -1048,7 +1045,7 @@ Partial Public Class MainWindow
 
                                                  '-- change currently displayed string number
                                                  ' (this shows the total bytes sent at top of elapsed time)
-                                                 _uploadTimer.CurrentValue = CDbl(e.BytesSent)                  ' elapsed time
+                                                 _uploadTimer.CurrentValue = e.BytesSent                  ' elapsed time
                                                  ' The bytes-sent text replaces the total-size text
                                                  ' set when the upload started.
                                                  _uploadTimer.CurrentStringNumber = 1                                         ' total bytes
