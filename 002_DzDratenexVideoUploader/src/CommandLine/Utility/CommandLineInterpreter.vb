@@ -84,7 +84,7 @@ Namespace CommandLine.Utility
                 ' absent, so callers can tell the two apart.
                 Dim arg As DictionaryEntry
                 For Each arg In commandlineArguments
-                    If [String].Equals([String].Compare(DirectCast(arg.Key, String), key, StringComparison.InvariantCultureIgnoreCase), 0) Then
+                    If [String].Compare(DirectCast(arg.Key, String), key, StringComparison.InvariantCultureIgnoreCase) = 0 Then
                         Return DirectCast(arg.Value, String)
                     End If
                 Next arg
