@@ -140,7 +140,7 @@ Public Class CustomMessageWindow
         End If
     End Sub
 
-    Private Sub MainWindow_Closed(sender As Object, e As EventArgs) Handles Me.Closed
+    Private Sub Window_Closed(sender As Object, e As EventArgs) Handles Me.Closed
     End Sub
 
     ''' <summary>
@@ -148,7 +148,7 @@ Public Class CustomMessageWindow
     ''' DialogResult, asks for confirmation first. The prompt defaults to No, and any answer but Yes
     ''' cancels the close.
     ''' </summary>
-    Private Sub MainWindow_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub Window_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         If _suppressingDialogButtonEnabled Then
             Dim result As MessageBoxResult = MessageBox.Show(StringResource.TEXT_ConfirmCloseNoticeWindow,
                     StringResource.TEXT_Confirm, MessageBoxButton.YesNo, MessageBoxImage.Information, MessageBoxResult.No)
@@ -159,7 +159,7 @@ Public Class CustomMessageWindow
         End If
     End Sub
 
-    Private Sub MainWindow_MouseLeftButtonDown(sender As Object, e As MouseButtonEventArgs) Handles Me.MouseLeftButtonDown
+    Private Sub Window_MouseLeftButtonDown(sender As Object, e As MouseButtonEventArgs) Handles Me.MouseLeftButtonDown
         ' DragMove needs the left button held down, which this event guarantees.
         Me.DragMove()
     End Sub

@@ -16,7 +16,7 @@ Partial Public Class AboutBox
 	Private Const CopyrightElement As String = "Copyright"
 	Private Const CompanyElement As String = "Company"
 
-	' Path to the AssemblyInfo element.
+	' Path to the ApplicationInfo element.
 	Private Const PathPrefix As String = "ApplicationInfo/"
 	''' <summary>
 	''' Each path is the prefix plus an element name, for example "ApplicationInfo/Title".
